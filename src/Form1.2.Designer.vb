@@ -1,0 +1,52 @@
+Partial Class Form1
+    Inherits MetroSuite.MetroForm
+
+    Friend WithEvents tscmd_ls_load As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tscmd_ls_save As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tscmd_new As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DatenLadenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tscmd_targetcodes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tscmd_lines As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents AusNeuenTTDataToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AusAktuellenDatenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tim_time As System.Windows.Forms.Timer
+    Friend WithEvents tim_refresh As System.Windows.Forms.Timer
+    Friend WithEvents GlassLabel1 As System.Windows.Forms.Label
+    Friend WithEvents cmd_datei As System.Windows.Forms.PictureBox
+    Friend WithEvents cmd_hof_functions As System.Windows.Forms.PictureBox
+    Friend WithEvents cmd_lst As System.Windows.Forms.PictureBox
+    Friend WithEvents cms_datei As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmd_hof_file As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cms_lst As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ZeigeAlleInfosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ZeigeAlleFahrtenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents EinsatzschichtHinzufügenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ÜberDasProgrammToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BETAVersionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ZurückZurAktuellenReleaseVersionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VersionsnummerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tscmd_ausOMSIMap As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents UhrzeitEinstellenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AktuelleComputeruhrzeitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StartuhrzeitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UhrzeitFestlegenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ServerfunktionenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VerbindenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AusloggenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlp_content As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents cmd_rein_raus As System.Windows.Forms.Button
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents lv_disponenten As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents cmd_send_msg As System.Windows.Forms.Button
+End Class

@@ -59,7 +59,7 @@ Public Class line
             ElseIf lines(x).Contains("[profile]") Then
                 ' Converting the text to minutes uses the current culture; the dot is swapped for
                 ' a comma to suit one that uses a decimal comma.
-                duration.Add(lst.actTime.AddMinutes(lines(x + 2).Trim.Replace(".", ",")) - lst.actTime)
+                duration.Add(TimeSpan.FromMinutes(lines(x + 2).Trim.Replace(".", ",")))
 
                 x += 2
             ElseIf lines(x).Contains("[profile_man_arr_time]") Or lines(x).Contains("[profile_man_dep_time]") Then

@@ -23,8 +23,8 @@ Partial Public Class Form1
     'Netzwerkaktionen
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         WouldYouLikeToSave()
-        If My.Computer.FileSystem.FileExists(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "SR Leitstelle\autosave.srlst")) Then
-            My.Computer.FileSystem.DeleteFile(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "SR Leitstelle\autosave.srlst"))
+        If My.Computer.FileSystem.FileExists(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "LANDANIX Leitstelle\autosave.srlst")) Then
+            My.Computer.FileSystem.DeleteFile(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "LANDANIX Leitstelle\autosave.srlst"))
         End If
         Try
             streamw.WriteLine("/exit")

@@ -92,8 +92,9 @@ Partial Public Class Form1
         ni_info.ShowBalloonTip(Integer.MaxValue, title, body, icon)
     End Sub
     Sub keepAppAlive()
+        ' DoEvents from this thread would race the UI thread for Mono's one shared message queue.
         While True
-            Application.DoEvents()
+            Thread.Sleep(50)
         End While
     End Sub
     Sub loadomsimaps()

@@ -202,7 +202,7 @@ Partial Public Class Form1
                 Dim exists As Boolean = False
                 For Each usr As User In FlowLayoutPanel1.Controls
                     Dim usrr As User = usr
-                    If usrr.duty.did = sch.did Then
+                    If usrr.duty Is sch Then
                         exists = True
                         Exit For
                     End If

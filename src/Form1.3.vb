@@ -318,7 +318,7 @@ Partial Public Class Form1
             Try
                 Invoke(New DAddItem(AddressOf AddItem), streamr.ReadLine())
             Catch ex As Exception
-                If ex.Message.Contains("WSACancelBlockingCall") Then
+                If TypeOf ex.InnerException Is SocketException AndAlso DirectCast(ex.InnerException, SocketException).SocketErrorCode = SocketError.Interrupted Then
                 Else
                     MessageBox.Show("Fehler bei der Verbindung zum Leitstellenserver: " + vbNewLine + vbNewLine + ex.Message)
                 End If

@@ -4,17 +4,7 @@
 set -e
 cd "$(dirname "$0")"
 dotnet build src >/dev/null && dotnet build stubs/Server >/dev/null
-# the server host names the code names point at this machine
-grep -q "dienst.example" /etc/hosts || echo "127.0.0.1 server.example updates.example dienst.example" >> /etc/hosts
-# certificate for https on port 443 (Mono's HttpListener), trusted by the program
-d="$HOME/.config/.mono/httplistener"
-if [ ! -f "$d/443.cer" ]; then
-  mkdir -p "$d" && t=$(mktemp -d)
-  openssl req -x509 -newkey rsa:2048 -nodes -keyout "$t/key.pem" -out "$t/cert.pem" -days 3650 -subj "/CN=dienst.example" -addext "subjectAltName=DNS:dienst.example" 2>/dev/null
-  openssl x509 -in "$t/cert.pem" -outform DER -out "$d/443.cer"
-  openssl rsa -in "$t/key.pem" -outform PVK -pvk-none -out "$d/443.pvk" 2>/dev/null
-  cert-sync --user "$t/cert.pem" >/dev/null
-fi
+sh stubs/Server/setup.sh
 # Mono saves a setting that still holds its default as empty: keep serverurl's default in the settings file
 exe="$PWD/src/bin/Debug/net48/ELROREXSRLeitstelleClient.exe"
 cfg="$HOME/.local/share/ELROREXSRLeitstelleClient/ELROREXSRLeitstelleClient.exe_Url_$(printf 'file://%s' "$exe" | sha1sum | cut -c1-40)/user.config"

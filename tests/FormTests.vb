@@ -101,7 +101,7 @@ Public Class FormTests
     <Fact>
     Public Sub HofFile_FillsTargetCodesAndLines()
         Dim f As New Form1()
-        Dim item As New ToolStripMenuItem With {.Tag = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "Test.hof")}
+        Dim item As New ToolStripMenuItem With {.Tag = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "Vehicles", "MAN_SD202", "Test.hof")}
         CallPrivate(f, "btnArrayHof_Click", item, EventArgs.Empty)
         Assert.Equal({"Anger - 2", "Dorf - 5"}, f.tscmd_targetcodes.DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text).ToArray())
         Dim line = DirectCast(f.tscmd_lines.DropDownItems(0), ToolStripMenuItem)

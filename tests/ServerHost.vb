@@ -81,7 +81,8 @@ Public Class FormHost
                 Form.tim_reconnecthelper.Stop()
                 Form.client.Close()
             End Sub)
-        DirectCast(GetType(Form1).GetField("t", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form), Thread).Join(5000)
+        Dim listen = DirectCast(GetType(Form1).GetField("t", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form), Thread)
+        If listen.ThreadState <> ThreadState.Unstarted Then listen.Join(5000)
     End Sub
 
     Public Function Run(Of T)(work As Func(Of T)) As T
@@ -97,13 +98,26 @@ Public Class FormHost
         Run(Sub() FormTests.CallPrivate(Form, name, args))
     End Sub
 
-    ''' <summary>Starts a handler that opens a message box and closes the box once it shows.</summary>
-    Public Sub ClickThroughMessageBox(name As String, ParamArray args As Object())
+    ''' <summary>Runs a private handler of Form1 and closes each dialog it opens; returns their types.</summary>
+    Public Function ClosingDialogs(name As String, ParamArray args As Object()) As List(Of String)
+        Dim closed As New List(Of String), done = False
         Dim before = Run(Function() Application.OpenForms.Count)
-        Form.BeginInvoke(New Action(Sub() FormTests.CallPrivate(Form, name, args)))
-        ServerHost.WaitFor(Function() Run(Function() Application.OpenForms.Count) > before)
-        Run(Sub() Application.OpenForms(Application.OpenForms.Count - 1).Close())
-    End Sub
+        Form.BeginInvoke(New Action(Sub()
+                                        FormTests.CallPrivate(Form, name, args)
+                                        done = True
+                                    End Sub))
+        Do Until done
+            Thread.Sleep(300)
+            Run(Sub()
+                    If Application.OpenForms.Count > before Then
+                        Dim dlg = Application.OpenForms(Application.OpenForms.Count - 1)
+                        closed.Add(dlg.GetType().Name)
+                        dlg.Close()
+                    End If
+                End Sub)
+        Loop
+        Return closed
+    End Function
 
     Public Function Messages() As String()
         Return Run(Function() Form.ListBox1.Items.Cast(Of String)().ToArray())

@@ -88,7 +88,8 @@ Public Class ServerTests
                            leiter.Form.userverwaltung.changeAuth("1")
                        End Sub)
             ServerHost.WaitFor(Function() list().Contains("dispo;1"))
-            ' restart: the client is told, drops the connection and logs in again
+            ' restart: the client is told, drops the connection and logs in again at the server of its settings
+            Global.ELROREX.SR_Leitstelle.Client.My.MySettings.Default.serverurl = "server.example"
             leiter.CallPrivate("ServerNeustartenToolStripMenuItem_Click", Nothing, EventArgs.Empty)
             ServerHost.WaitFor(Function() leiter.Messages().Contains("Server wird neugestartet ..."))
             ServerHost.WaitFor(Function() leiter.Messages().Count(Function(m) m = "Verbindung erfolgreich hergestellt.") = 2)

@@ -209,7 +209,9 @@ Partial Public Class Form1
                 Next
                 Try
                     If Not exists Then
-                        FlowLayoutPanel1.Controls.Add(New User(sch, Me))
+                        ' A panel without open trips disposes itself; Mono would add it without an ObjectDisposedException.
+                        Dim panel As New User(sch, Me)
+                        If Not panel.IsDisposed Then FlowLayoutPanel1.Controls.Add(panel)
                     End If
                 Catch ex As ObjectDisposedException
                 End Try

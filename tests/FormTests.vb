@@ -42,12 +42,15 @@ Public Class FormTests
     <Fact>
     Public Sub NewDuty_GetsItsOwnPanelOnRefresh()
         Dim f = Loaded(New Date(2026, 12, 16, 8, 30, 0))
+        ' an own duty whose only trip is done gets no panel
+        Dim done As New Schicht With {.lst = f.lst, .dutyid = "Erledigt", .drivingdays = New DrivingDay(1023)}
+        done.dutys.Add(New Duty(f.lst.lines(0), New Date(2026, 12, 16, 9, 0, 0), 0, 0) With {.done = True})
+        f.lst.schichten.Add(done)
         Dim copy As New Schicht With {.lst = f.lst, .dutyid = "Verstärker", .drivingdays = New DrivingDay(1023)}
         copy.dutys.AddRange(f.lst.schichten(0).dutys.Select(Function(d) New Duty(d.line, d.departure, d.dayoffset, d.time)))
         f.lst.schichten.Add(copy)
         f.refreshData()
-        Assert.Equal(3, Panels(f).Count)
-        Assert.Same(copy, Panels(f)(2).duty)
+        Assert.Equal({"Testmap - Tag", "Testmap - Werktag", "Verstärker"}, Panels(f).Select(Function(u) u.duty.dutyid).ToArray())
     End Sub
 
     <Fact>

@@ -124,5 +124,9 @@ Public Class FormTests
         Dim width = f.Panel1.Width
         CallPrivate(f, "cmd_rein_raus_Click", f.cmd_rein_raus, EventArgs.Empty)
         Assert.Equal(If(width = 0, 400, 0), f.Panel1.Width)
+        ' dragging the title label moves the window, here without user32: the offset in the form's coordinates
+        CallPrivate(f.GlassLabel1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        CallPrivate(f.GlassLabel1, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 6, 6, 0))
+        Assert.Equal(Point.Subtract(Control.MousePosition, New Size(f.GlassLabel1.Left + 5, f.GlassLabel1.Top + 5)), f.Location)
     End Sub
 End Class

@@ -18,13 +18,7 @@ Partial Public Class Form1
             Dim currentversion As String = My.Resources.internal_version
 
             If CInt(newversion) > CInt(currentversion) Then
-                webc.DownloadFile("http://updates.example/Programme/LANDANIX Leitstelle/Update.exe", Application.StartupPath & "\Update.exe")
-                If checkSignature(Application.StartupPath & "\Update.exe", webc.DownloadString("http://updates.example/Programme/LANDANIX Leitstelle/Update.exe.sig")) Then
-                    Process.Start(Application.StartupPath & "\Update.exe")
-                    End
-                Else
-                    MsgBox("Es ist ein Update vorhanden, jedoch kann die Signatur des Updaters nicht geprüft werden.")
-                End If
+                updateInstallieren(webc)
             ElseIf CInt(newversion) < CInt(currentversion) Then
                 BETAVersionToolStripMenuItem.Visible = True
                 VersionsnummerToolStripMenuItem.Text = "Versionsnummer: " & My.Resources.internal_version
@@ -76,6 +70,22 @@ Partial Public Class Form1
         tim_time.Start()
         tim_server.Start()
         tim_refresh.Start()
+    End Sub
+    Sub updateInstallieren(webc As WebClient)
+        webc.DownloadFile("http://updates.example/Programme/LANDANIX Leitstelle/Update.exe", Application.StartupPath & "\Update.exe")
+        If checkSignature(Application.StartupPath & "\Update.exe", webc.DownloadString("http://updates.example/Programme/LANDANIX Leitstelle/Update.exe.sig")) Then
+            Process.Start(Application.StartupPath & "\Update.exe")
+            End
+        Else
+            MsgBox("Es ist ein Update vorhanden, jedoch kann die Signatur des Updaters nicht geprüft werden.")
+        End If
+    End Sub
+    Private Sub ZurückZurAktuellenReleaseVersionToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ZurückZurAktuellenReleaseVersionToolStripMenuItem.Click
+        Try
+            updateInstallieren(New WebClient)
+        Catch ex As Exception
+            MsgBox("Fehler beim Überprüfen auf Updates: " & vbCrLf & vbCrLf & ex.Message)
+        End Try
     End Sub
     Sub showLoading()
         DotProgressbar1.Visible = True

@@ -1,14 +1,44 @@
 ' Stand-in for the library dotNetBase.Windows.Forms, which no registry serves: only the members
-' this program uses. messageBoxEx hands on to MessageBox, progressOverlay lays a panel with title,
-' description and progress bar over its Owner, DateTimePicker asks for a date and time in a
-' small modal dialog.
+' this program uses. messageBoxEx shows a modal dialog with header, icon, the text in a scrolling
+' read-only box and the buttons given, progressOverlay lays a panel with title, description and
+' progress bar over its Owner, DateTimePicker asks for a date and time in a small modal dialog.
 Imports WF = System.Windows.Forms
 
 Namespace dotNetBase.Windows.Forms
 
     Public Class messageBoxEx
         Public Shared Function Show(owner As WF.IWin32Window, title As String, header As String, text As String, buttons As WF.MessageBoxButtons, icon As WF.MessageBoxIcon) As WF.DialogResult
-            Return WF.MessageBox.Show(owner, header & vbNewLine & vbNewLine & text, title, buttons, icon)
+            Dim results As WF.DialogResult() = {WF.DialogResult.OK}
+            Select Case buttons
+                Case WF.MessageBoxButtons.OKCancel : results = {WF.DialogResult.OK, WF.DialogResult.Cancel}
+                Case WF.MessageBoxButtons.AbortRetryIgnore : results = {WF.DialogResult.Abort, WF.DialogResult.Retry, WF.DialogResult.Ignore}
+                Case WF.MessageBoxButtons.YesNoCancel : results = {WF.DialogResult.Yes, WF.DialogResult.No, WF.DialogResult.Cancel}
+                Case WF.MessageBoxButtons.YesNo : results = {WF.DialogResult.Yes, WF.DialogResult.No}
+                Case WF.MessageBoxButtons.RetryCancel : results = {WF.DialogResult.Retry, WF.DialogResult.Cancel}
+            End Select
+            Dim texts As New Dictionary(Of WF.DialogResult, String) From {{WF.DialogResult.OK, "OK"}, {WF.DialogResult.Cancel, "Abbrechen"}, {WF.DialogResult.Abort, "Abbrechen"}, {WF.DialogResult.Retry, "Wiederholen"}, {WF.DialogResult.Ignore, "Ignorieren"}, {WF.DialogResult.Yes, "Ja"}, {WF.DialogResult.No, "Nein"}}
+            Dim symbol As Icon = Nothing
+            Select Case icon
+                Case WF.MessageBoxIcon.Information : symbol = SystemIcons.Information
+                Case WF.MessageBoxIcon.Warning : symbol = SystemIcons.Warning
+                Case WF.MessageBoxIcon.Error : symbol = SystemIcons.Error
+                Case WF.MessageBoxIcon.Question : symbol = SystemIcons.Question
+            End Select
+            Using dlg As New WF.Form With {.Text = title, .FormBorderStyle = WF.FormBorderStyle.FixedDialog, .StartPosition = WF.FormStartPosition.CenterParent, .ClientSize = New Size(480, 360), .MinimizeBox = False, .MaximizeBox = False, .ShowInTaskbar = False}
+                Dim buttonRow As New WF.FlowLayoutPanel With {.Dock = WF.DockStyle.Bottom, .Height = 40, .FlowDirection = WF.FlowDirection.RightToLeft, .Padding = New WF.Padding(6)}
+                For i As Integer = results.Length - 1 To 0 Step -1
+                    Dim button As New WF.Button With {.Text = texts(results(i)), .DialogResult = results(i)}
+                    buttonRow.Controls.Add(button)
+                    If i = 0 Then dlg.AcceptButton = button
+                Next
+                dlg.Controls.Add(New WF.TextBox With {.Text = text, .Multiline = True, .ReadOnly = True, .ScrollBars = WF.ScrollBars.Vertical, .TabStop = False, .Dock = WF.DockStyle.Fill})
+                dlg.Controls.Add(buttonRow)
+                Dim headerRow As New WF.Panel With {.Dock = WF.DockStyle.Top, .Height = 48}
+                headerRow.Controls.Add(New WF.Label With {.Text = header, .Font = New Font(WF.Control.DefaultFont, FontStyle.Bold), .TextAlign = ContentAlignment.MiddleLeft, .Dock = WF.DockStyle.Fill})
+                If symbol IsNot Nothing Then headerRow.Controls.Add(New WF.PictureBox With {.Image = symbol.ToBitmap(), .SizeMode = WF.PictureBoxSizeMode.CenterImage, .Dock = WF.DockStyle.Left, .Width = 48})
+                dlg.Controls.Add(headerRow)
+                Return dlg.ShowDialog(owner)
+            End Using
         End Function
     End Class
 

@@ -39,10 +39,13 @@ Public Class WebTests
         Using host As New FormHost()
             ' published version older than this one: BETA marker; the changelog of the new version
             File.WriteAllText(version, "201601022")
-            Assert.Equal({"MessageBoxForm", "Login"}, host.ClosingDialogs("Form1_Load", host.Form, EventArgs.Empty).ToArray())
+            Assert.Equal({"Form", "Login"}, host.ClosingDialogs("Form1_Load", host.Form, EventArgs.Empty).ToArray())
             Assert.True(host.Run(Function() host.Form.BETAVersionToolStripMenuItem.Available))
             Assert.Equal("Versionsnummer: 201601031", host.Run(Function() host.Form.VersionsnummerToolStripMenuItem.Text))
             Assert.Equal(201601031, Global.ELROREX.SR_Leitstelle.Client.My.MySettings.Default.changelogversion)
+            ' back to the release version: the updater is fetched, its signature cannot be checked
+            Assert.Equal({"MessageBoxForm"}, host.ClosingDialogs("ZurückZurAktuellenReleaseVersionToolStripMenuItem_Click", Nothing, EventArgs.Empty).ToArray())
+            Assert.True(ServerHost.Printed("/Programme/LANDANIX Leitstelle/Update.exe.sig -> 200"))
         End Using
         Using host As New FormHost()
             ' same version: no message and no changelog, only the login

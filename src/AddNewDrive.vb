@@ -49,17 +49,17 @@ Public Class AddNewDrive
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ' Stays -1 for a shift without trips, since indexing Count - 1 throws before the
+        ' Stays 0 for a shift without trips, since indexing Count - 1 throws before the
         ' assignment.
-        Dim offset As Integer = -1
+        Dim offset As Integer = 0
         Dim plusOneOffset As Boolean = False
         Try
 
 
             offset = duty.dutys(duty.dutys.Count - 1).dayoffset
-            ' If the last trip ends before the chosen departure, the offset goes up by one:
+            ' If the chosen departure lies before the end of the last trip, it is on the next day:
             ' dayoffset 2 becomes 3.
-            If duty.dutys(duty.dutys.Count - 1).departure.Add(duty.dutys(duty.dutys.Count - 1).time) < dtp_departure.Value Then plusOneOffset = True
+            If duty.dutys(duty.dutys.Count - 1).departure.Add(duty.dutys(duty.dutys.Count - 1).time) > dtp_departure.Value Then plusOneOffset = True
         Catch
         End Try
         If plusOneOffset Then offset = offset + 1

@@ -5,6 +5,7 @@ Public Class Changelog
     ''' non-numeric text makes the comparison throw InvalidCastException.
     ''' </summary>
     Public Shared Function getChangelog(oldversion As String) As String
+        list.Clear()
         fillChangelogList()
         ' Callers coming from a version below this key have their saved nickname and password
         ' cleared first.

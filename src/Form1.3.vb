@@ -316,7 +316,9 @@ Partial Public Class Form1
     Private Sub Listen()
         While client.Connected
             Try
-                Invoke(New DAddItem(AddressOf AddItem), streamr.ReadLine())
+                Dim zeile As String = streamr.ReadLine()
+                If zeile Is Nothing Then client.Close() : Exit While
+                Invoke(New DAddItem(AddressOf AddItem), zeile)
             Catch ex As Exception
                 If TypeOf ex.InnerException Is SocketException AndAlso DirectCast(ex.InnerException, SocketException).SocketErrorCode = SocketError.Interrupted Then
                 Else
@@ -333,7 +335,7 @@ Partial Public Class Form1
         Dim btSignature As Byte()
         Try
             btSignature = System.Convert.FromBase64String(signature)
-            RSA.FromXmlString(New Net.WebClient().DownloadString(My.Resources.PublicKey))
+            RSA.FromXmlString(My.Resources.PublicKey)
             Return RSA.VerifyData(btData, GetType(SHA1), btSignature)
         Catch
             Return False

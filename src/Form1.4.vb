@@ -44,7 +44,7 @@ Partial Public Class Form1
             If MsgBox("Es wurde ein Absturz festgestellt. Sollen Daten wiederhergestellt werden?", MsgBoxStyle.YesNo) = vbYes Then
                 FlowLayoutPanel1.Controls.Clear()
                 Dim filstream As FileStream
-                Dim binaryformater As New BinaryFormatter
+                Dim binaryformater As New BinaryFormatter With {.Binder = New LeitstelleBinder}
                 filstream = New FileStream(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "LANDANIX Leitstelle\autosave.srlst"), FileMode.Open)
                 lst = New Leitstelle
                 Try
@@ -55,10 +55,10 @@ Partial Public Class Form1
                     End If
                 Catch ex As Serialization.SerializationException
                     MsgBox("Serialisierung: " & ex.Message)
-                    Exit Sub
+                    lst = Nothing
                 Catch ex As IO.IOException
                     MsgBox("Lesefehler: " & ex.Message)
-                    Exit Sub
+                    lst = Nothing
                 Finally
                     filstream.Close()
                 End Try
@@ -89,6 +89,7 @@ Partial Public Class Form1
     End Sub
     Sub showLoading()
         DotProgressbar1.Visible = True
+        If keepApp.IsAlive Then keepApp.Abort()
         keepApp = New Thread(AddressOf keepAppAlive)
         keepApp.Start()
         Application.DoEvents()
@@ -117,12 +118,14 @@ Partial Public Class Form1
                     AddHandler __tscmd.Click, AddressOf btnArrayMaps_Click
                 End If
             Next
+            If My.Computer.FileSystem.DirectoryExists(My.Settings.omsipath & "\Vehicles\MAN_SD202") Then
             For Each pin As String In My.Computer.FileSystem.GetFiles(My.Settings.omsipath & "\Vehicles\MAN_SD202\", FileIO.SearchOption.SearchTopLevelOnly, "*.hof")
                 Dim __tscmd As ToolStripMenuItem = DatenLadenToolStripMenuItem.DropDownItems.Add(pin.Replace(My.Settings.omsipath & "\Vehicles\MAN_SD202\", ""))
                 __tscmd.Tag = pin
                 btnArrayHof.Add(__tscmd)
                 AddHandler __tscmd.Click, AddressOf btnArrayHof_Click
             Next
+            End If
         Else
             Dim frm As New FolderBrowserDialog
             With frm
@@ -130,9 +133,9 @@ Partial Public Class Form1
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
                     My.Settings.omsipath = .SelectedPath
                     My.Settings.Save()
+                    loadomsimaps()
                 End If
             End With
-            loadomsimaps()
         End If
     End Sub
     Private Sub btnArrayMaps_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -159,7 +162,7 @@ Partial Public Class Form1
     Private Sub btnArrayHof_Click(ByVal sender As Object, ByVal e As EventArgs)
         showLoading()
         Dim __tscmd As ToolStripMenuItem = DirectCast(sender, ToolStripMenuItem)
-        hof = New ELROREX.Drucker.Backend.Enterprise(My.Computer.FileSystem.ReadAllText(__tscmd.Tag, System.Text.Encoding.GetEncoding(1250)).Split(vbCrLf))
+        hof = New ELROREX.Drucker.Backend.Enterprise(My.Computer.FileSystem.ReadAllText(__tscmd.Tag, System.Text.Encoding.GetEncoding(1250)).Split({vbCrLf}, StringSplitOptions.None))
         refresh_hof_data()
         closeLoading()
     End Sub
@@ -296,6 +299,7 @@ Partial Public Class Form1
 
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles EinsatzschichtHinzufügenToolStripMenuItem.Click
+        If lst Is Nothing Then MsgBox("Bitte zuerst eine Leitstelle laden.") : Exit Sub
         Dim sch As New Schicht
         sch.dutyid = InputBox("Bitte benennen Sie die neue Schicht.")
         If sch.dutyid = "" Then Exit Sub
@@ -334,12 +338,15 @@ Partial Public Class Form1
     End Sub
 
     Private Sub AusAktuellenDatenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AusAktuellenDatenToolStripMenuItem.Click
+        If lst Is Nothing Then MsgBox("Bitte zuerst eine Leitstelle laden.") : Exit Sub
         Dim new_lst As Leitstelle = lst
-        new_lst.cleanup()
         WouldYouLikeToSave()
+        new_lst.cleanup()
         lst = new_lst
-        streamw.WriteLine("/map " & lst.mapname)
-        streamw.Flush()
+        If client.Connected Then
+            streamw.WriteLine("/map " & lst.mapname)
+            streamw.Flush()
+        End If
     End Sub
     Sub WouldYouLikeToSave()
         If Not lst Is Nothing Then
@@ -380,16 +387,21 @@ Partial Public Class Form1
             If f = Windows.Forms.DialogResult.OK Then
                 FlowLayoutPanel1.Controls.Clear()
                 Dim filstream As FileStream
-                Dim binaryformater As New BinaryFormatter
+                Dim binaryformater As New BinaryFormatter With {.Binder = New LeitstelleBinder}
                 filstream = New FileStream(.FileName, FileMode.Open)
+                Dim alt As Leitstelle = lst
                 lst = New Leitstelle
                 Try
                     lst = binaryformater.Deserialize(filstream)
                 Catch ex As Serialization.SerializationException
                     MsgBox("Serialisierung: " & ex.Message)
+                    lst = alt
+                    refreshData()
                     Exit Sub
                 Catch ex As IO.IOException
                     MsgBox("Lesefehler: " & ex.Message)
+                    lst = alt
+                    refreshData()
                     Exit Sub
                 Finally
                     filstream.Close()
@@ -400,8 +412,10 @@ Partial Public Class Form1
         End With
         MsgBox("Erfolgreich geladen. Eine eventuell geladene hof-Datei muss neu geladen werden.")
         refreshData()
-        streamw.WriteLine("/map " & lst.mapname)
-        streamw.Flush()
+        If client.Connected Then
+            streamw.WriteLine("/map " & lst.mapname)
+            streamw.Flush()
+        End If
     End Sub
 
     Private Sub cmd_change_all_to_general_Click(sender As Object, e As EventArgs) Handles ZeigeAlleInfosToolStripMenuItem.Click

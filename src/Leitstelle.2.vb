@@ -121,9 +121,8 @@ Public Class Schicht
                     Exit While
                 End If
             ElseIf data(i).Contains("[addtrip]") Then
-                ' Swaps a decimal point for a comma before CDbl, for a culture that uses a
-                ' comma as its decimal separator.
-                Dim time As Double = CDbl(data(i + 3).Trim.Replace(".", ","))
+                ' Val reads the decimal point whatever the culture.
+                Dim time As Double = Val(data(i + 3).Trim)
                 Dim dayoffset As Integer = 0
                 ' Minutes of 1440 or more belong to the next day. For example, 1500 gives
                 ' 01:00 on 2 January of year 1, with dayoffset 1.

@@ -90,8 +90,6 @@ Public Class Leitstelle
 
 
         Next
-        ' At least one tour must have been loaded, or the first lookup in refreshAllTimes
-        ' fails.
         refreshAllTimes()
     End Sub
 
@@ -99,7 +97,7 @@ Public Class Leitstelle
         Dim i As Integer = 0
         Dim temp As Schicht
         ' Loesche ersatzdienste 
-        Do
+        Do Until schichten.Count = i
             temp = schichten(i)
             If temp.dutyid.EndsWith("[ND]") Then
                 schichten.Remove(temp)
@@ -108,10 +106,10 @@ Public Class Leitstelle
                 i += 1
             End If
 
-        Loop Until schichten.Count = i
+        Loop
 
         i = 0
-        Do
+        Do Until schichten.Count = i
 
             temp = schichten(i)
 
@@ -160,7 +158,7 @@ Public Class Leitstelle
             End If
             i += 1
 
-        Loop Until schichten.Count = i
+        Loop
 
     End Sub
 
@@ -291,8 +289,8 @@ Public Class Leitstelle
     End Structure
 
 #Region "Zeit"
-    Private timetype As Integer = 0
-    Private timediff As TimeSpan
+    Friend timetype As Integer = 0
+    Friend timediff As TimeSpan
     Private starttime As Date
 
     Sub realTime()
@@ -394,5 +392,22 @@ Public Class Holidays
 
     Public Overrides Function ToString() As String
         Return startdate.ToString() + "-" + enddate.ToString()
+    End Function
+End Class
+
+''' <summary>
+''' Reads only the program's own types and the lists, pairs, dates and times they hold from a
+''' Leitstelle file; any other type ends the reading with a SerializationException.
+''' </summary>
+Public Class LeitstelleBinder
+    Inherits Runtime.Serialization.SerializationBinder
+
+    Public Overrides Function BindToType(assemblyName As String, typeName As String) As Type
+        If New Reflection.AssemblyName(assemblyName).Name = GetType(Leitstelle).Assembly.GetName().Name Then Return Nothing
+        Select Case typeName.Split("["c)(0)
+            Case "System.Collections.Generic.List`1", "System.Collections.Generic.KeyValuePair`2", "System.DateTime", "System.TimeSpan"
+                Return Nothing
+        End Select
+        Throw New Runtime.Serialization.SerializationException("Unerwarteter Typ in der Datei: " & typeName)
     End Function
 End Class

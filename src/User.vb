@@ -9,9 +9,9 @@ Public Class User : Implements IComparable
     Dim onRefresh As Boolean = False
 
     ''' <summary>
-    ''' Any non-User compares equal. An unassigned Me sorts before an assigned s, and two unassigned
-    ''' shifts sort by descending dutyid. Otherwise only vehiclenumber decides, descending, whatever
-    ''' s's state is.
+    ''' Any non-User compares equal. An unassigned shift sorts before an assigned one, and two
+    ''' unassigned shifts sort by descending dutyid. Two assigned shifts sort by vehiclenumber,
+    ''' descending.
     ''' </summary>
     Public Function CompareTo(ByVal o As Object) As Integer Implements System.IComparable.CompareTo
         If TypeOf (o) IsNot User Then Return 0
@@ -26,7 +26,7 @@ Public Class User : Implements IComparable
                 Return -1
             End If
         Else
-
+            If s.duty.state = state.nichtZugeteilt Then Return 1
             If s.duty.vehiclenumber < Me.duty.vehiclenumber Then Return -1
             If s.duty.vehiclenumber > Me.duty.vehiclenumber Then Return 1
             Return 0
@@ -210,8 +210,8 @@ Public Class User : Implements IComparable
             par.streamw.Flush()
             par.streamw.WriteLine("/setuserbus " + txt_username.Text + ";" + cmb_bustype.Text + ";" + txt_wagen.Text)
             par.streamw.Flush()
-            ' Line feeds become spaces so the remark stays within one WriteLine command.
-            par.streamw.WriteLine("/setuserinfo " + txt_username.Text + ";" + duty.comment.Replace(vbLf, " "))
+            ' Line breaks become spaces so the remark stays within one WriteLine command.
+            par.streamw.WriteLine("/setuserinfo " + txt_username.Text + ";" + duty.comment.Replace(vbCr, "").Replace(vbLf, " "))
             par.streamw.Flush()
             ' Rows are joined by "#" and cells by "~", from line to arrival. Two trips give
             ' "12~A~08:05~B~08:30#12~B~08:40~A~09:05".
@@ -387,7 +387,7 @@ Public Class User : Implements IComparable
             End If
         Next
         If par.lstuser.Contains(txt_username.Text) Then
-            txt_username.Items.Add(txt_username.Text)
+            If Not txt_username.Items.Contains(txt_username.Text) Then txt_username.Items.Add(txt_username.Text)
             Button2.Enabled = True
         Else
             Button2.Enabled = False
@@ -401,6 +401,7 @@ Public Class User : Implements IComparable
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_random.Click
         Dim r As New System.Random
+        If cmb_bustype.Items.Count = 0 Then Return
         cmb_bustype.Text = cmb_bustype.Items(r.Next(0, cmb_bustype.Items.Count))
         Try : txt_wagen.Text = txt_wagen.Items(r.Next(0, txt_wagen.Items.Count)) : Catch : End Try
 

@@ -31,15 +31,19 @@ Public Class Userverwaltung
 
     Private Sub cmd_add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_add.Click
         Dim newName As String = InputBox("Bitte geben sie den Namen ein.")
-        If newName.Contains(";") Then Exit Sub
-        par.streamw.WriteLine("/adduser " & newName & ";" & MD5StringHash("12345") & ";2")
+        If newName = "" Or newName.Contains(";") Then Exit Sub
+        Dim newPass As String = InputBox("Bitte das Passwort des neuen Benutzers eingeben. Achtung: Wird angezeigt!")
+        If newPass = "" Then Exit Sub
+        par.streamw.WriteLine("/adduser " & newName & ";" & MD5StringHash(newPass) & ";2")
         par.streamw.Flush()
         refreshData()
     End Sub
 
     Private Sub cmd_passwd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_passwd.Click
         If ListBox1.SelectedItem Is Nothing Then Exit Sub
-        par.streamw.WriteLine("/changeuserpasswd " & ListBox1.SelectedItem.ToString.Split(";"c)(0) & ";" & MD5StringHash(InputBox("Bitte neues PW eingeben. Achtung: Wird angezeigt!")))
+        Dim newPass As String = InputBox("Bitte neues PW eingeben. Achtung: Wird angezeigt!")
+        If newPass = "" Then Exit Sub
+        par.streamw.WriteLine("/changeuserpasswd " & ListBox1.SelectedItem.ToString.Split(";"c)(0) & ";" & MD5StringHash(newPass))
         par.streamw.Flush()
         refreshData()
     End Sub

@@ -57,9 +57,8 @@ Public Class line
                 Next
                 x += 2
             ElseIf lines(x).Contains("[profile]") Then
-                ' Converting the text to minutes uses the current culture; the dot is swapped for
-                ' a comma to suit one that uses a decimal comma.
-                duration.Add(TimeSpan.FromMinutes(lines(x + 2).Trim.Replace(".", ",")))
+                ' Val reads the decimal point whatever the culture.
+                duration.Add(TimeSpan.FromMinutes(Val(lines(x + 2).Trim)))
 
                 x += 2
             ElseIf lines(x).Contains("[profile_man_arr_time]") Or lines(x).Contains("[profile_man_dep_time]") Then
@@ -67,7 +66,7 @@ Public Class line
                 If duration.Count = 1 Then
                     ' Only the first profile supplies stop times. The key is the stop index and
                     ' the value is minutes after trip start, as read by getStopTime.
-                    stoptime.Add(New KeyValuePair(Of Integer, Double)(lines(x + 1).Trim, lines(x + 2).Trim.Replace(".", ",")))
+                    stoptime.Add(New KeyValuePair(Of Integer, Double)(lines(x + 1).Trim, Val(lines(x + 2).Trim)))
                 End If
                 x += 2
             ElseIf lines(x).Contains("[profile_otherstopping]") Then

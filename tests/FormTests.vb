@@ -27,6 +27,8 @@ Public Class FormTests
         Assert.Equal({"7", "Anger", "10:00", "Dorf", "10:40"}, u1.ListView1.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Select(Function(s) s.Text).ToArray())
         u1.ListBox1.SelectedIndex = 2
         Assert.Equal(state.Unterwegs, u1.duty.state)
+        ' panels sort unassigned before assigned, the same from either side
+        Assert.Equal({1, -1}, {u1.CompareTo(Panels(f)(1)), Panels(f)(1).CompareTo(u1)})
         Assert.Equal(Color.Lime, u1.GroupBox1.BackColor)
         u1.txt_bemerkung.Text = "Umleitung"
         Assert.Equal("Umleitung", u1.duty.comment)
@@ -64,6 +66,7 @@ Public Class FormTests
         CallPrivate(dlg, "Button1_Click", dlg.Button1, EventArgs.Empty)
         Assert.Equal("Dorf", sch.dutys(0).line.target)
         Assert.Equal(TimeSpan.FromMinutes(30), sch.dutys(0).time)
+        Assert.Equal(0, sch.dutys(0).dayoffset)
         dlg = New AddNewDrive(lst, sch)
         dlg.ListBox1.SelectedItem = "Eigene Linie"
         dlg.txt_start.Text = "Depot"
@@ -73,8 +76,14 @@ Public Class FormTests
         CallPrivate(dlg, "Button1_Click", dlg.Button1, EventArgs.Empty)
         Assert.Equal({"Depot", "Anger"}, sch.dutys(1).line.stations.ToArray())
         Assert.Equal(TimeSpan.FromMinutes(15), sch.dutys(1).time)
-        ' it starts after the trip before it ended: the day offset goes up by one
-        Assert.Equal(sch.dutys(0).dayoffset + 1, sch.dutys(1).dayoffset)
+        ' it starts after the trip before it ended: the same day
+        Assert.Equal(0, sch.dutys(1).dayoffset)
+        ' it starts before the trip before it ended: the next day
+        dlg = New AddNewDrive(lst, sch)
+        dlg.ListBox1.SelectedItem = lst.getLineByOmsiInternal("A").ToString()
+        dlg.dtp_departure.Value = New Date(2026, 12, 16, 5, 0, 0)
+        CallPrivate(dlg, "Button1_Click", dlg.Button1, EventArgs.Empty)
+        Assert.Equal(1, sch.dutys(2).dayoffset)
     End Sub
 
     <Fact>
@@ -85,7 +94,14 @@ Public Class FormTests
         CallPrivate(f, "tim_refresh_Tick", f, EventArgs.Empty)
         Dim saved As Leitstelle
         Using s = IO.File.OpenRead(file)
-            saved = New BinaryFormatter().Deserialize(s)
+            saved = New BinaryFormatter With {.Binder = New LeitstelleBinder}.Deserialize(s)
+        End Using
+        ' a file holding anything but a Leitstelle is not read
+        Using s = IO.File.Create(file)
+            Call New BinaryFormatter().Serialize(s, New Text.StringBuilder("Leitstelle"))
+        End Using
+        Using s = IO.File.OpenRead(file)
+            Assert.Throws(Of Runtime.Serialization.SerializationException)(Function() New BinaryFormatter With {.Binder = New LeitstelleBinder}.Deserialize(s))
         End Using
         IO.File.Delete(file)
         Assert.Equal(f.lst.mapname, saved.mapname)
@@ -99,6 +115,8 @@ Public Class FormTests
         Dim result = f.analyse(New Date(2026, 12, 16, 6, 58, 0), New Date(2026, 12, 16, 7, 1, 0))
         Assert.Equal({New Date(2026, 12, 16, 6, 58, 0), New Date(2026, 12, 16, 6, 59, 0), New Date(2026, 12, 16, 7, 0, 0)}, result.Select(Function(r) r.Key).ToArray())
         Assert.Equal({1, 1, 2}, result.Select(Function(r) r.Value).ToArray())
+        ' the dispatch clock goes back to where it stood
+        Assert.InRange((f.lst.actTime - New Date(2026, 12, 16, 8, 30, 0)).TotalMinutes, 0, 1)
     End Sub
 
     <Fact>
@@ -112,6 +130,18 @@ Public Class FormTests
         Assert.Equal("7", line.Text)
         Assert.Equal("01 -> Dorf(5)", circ.Text)
         Assert.Equal({"Teststadt Anger 1", "Teststadt Dorf 2"}, circ.DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text).ToArray())
+        ' a second busy indicator ends the first one
+        f.showLoading()
+        Dim first = DirectCast(f.GetType().GetField("keepApp", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Threading.Thread)
+        f.showLoading()
+        f.closeLoading()
+        Assert.True(first.Join(5000))
+        ' a simulator folder without that vehicle still offers its maps
+        Dim folder = Path.Combine(Path.GetTempPath(), "omsi-" & Process.GetCurrentProcess().Id)
+        Directory.CreateDirectory(Path.Combine(folder, "maps", "Karte", "TTData"))
+        Global.ELROREX.SR_Leitstelle.Client.My.MySettings.Default.omsipath = folder
+        f.loadomsimaps()
+        Assert.EndsWith("Karte", f.tscmd_ausOMSIMap.DropDownItems(0).Text)
     End Sub
 
     <Fact>

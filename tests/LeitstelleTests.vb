@@ -31,6 +31,14 @@ Public Class LeitstelleTests
         Assert.Equal(TimeSpan.FromMinutes(40), tag.dutys(1).time)
         Assert.Equal(New Date(2026, 12, 16, 10, 0, 0), tag.dutys(1).departure)
         Assert.Equal(1, tag.getActDriveID())
+        ' a culture with a decimal point reads the same minutes
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+        Try
+            Assert.Equal(12.5, Load(New Date(2026, 12, 16, 8, 30, 0)).getLineByOmsiInternal("A").getStopTime(1))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
     <Fact>
@@ -86,5 +94,7 @@ Public Class LeitstelleTests
         Assert.InRange((Now.AddHours(-2) - lst.actTime).TotalSeconds, -1, 1)
         lst.realTime()
         Assert.InRange((Now - lst.actTime).TotalSeconds, -1, 1)
+        ' a Leitstelle without tours takes a time as well
+        Call New Leitstelle().changeTime(Now)
     End Sub
 End Class

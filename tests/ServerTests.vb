@@ -27,6 +27,12 @@ Public Class ServerTests
             ServerHost.WaitFor(Function() leiter.Messages().Contains("PN von dispo: Geheim"))
             dispo.CallPrivate("AusloggenToolStripMenuItem_Click", Nothing, EventArgs.Empty)
             ServerHost.WaitFor(Function() leiter.Messages().Contains("Disponent dispo hat sich abgemeldet"))
+            ' the server ends the connection: the client sees it closed
+            leiter.Run(Sub()
+                           leiter.Form.streamw.WriteLine("/exit")
+                           leiter.Form.streamw.Flush()
+                       End Sub)
+            ServerHost.WaitFor(Function() Not leiter.Run(Function() leiter.Form.client.Connected))
         End Using
     End Sub
 
@@ -62,9 +68,11 @@ Public Class ServerTests
             leiter.Run(Sub()
                            panel.txt_username.Items.Add("Erika")
                            panel.txt_username.Text = "Erika"
+                           panel.txt_bemerkung.Text = "Umleitung" & vbCrLf & "Baustelle"
                            panel.sendData()
                        End Sub)
             ServerHost.WaitFor(Function() ServerHost.Printed("/setuserduty Erika;Testmap - Tag"))
+            ServerHost.WaitFor(Function() ServerHost.Printed("/setuserinfo Erika;Umleitung Baustelle"))
             ServerHost.Console("/usrlstlogout Erika")
             ServerHost.WaitFor(Function() leiter.Run(Function() panel.duty.state = state.Unfall))
             Assert.Equal("Erika DISCONN", panel.duty.user)

@@ -56,7 +56,8 @@ Public Class WebTests
             File.WriteAllText(version, "201701011")
             Assert.Equal({"MessageBoxForm", "Login"}, host.ClosingDialogs("Form1_Load", host.Form, EventArgs.Empty).ToArray())
             Assert.True(ServerHost.Printed("/Programme/LANDANIX Leitstelle/Update.exe.sig -> 200"))
-            Assert.True(ServerHost.Printed("/Programme/LANDANIX Leitstelle/PublicKey.xml -> 404"))
+            ' the key that checks it is the program's own, not fetched
+            Assert.False(ServerHost.Printed("PublicKey.xml"))
         End Using
     End Sub
 End Class

@@ -317,7 +317,7 @@ Partial Public Class Form1
         While client.Connected
             Try
                 Dim zeile As String = streamr.ReadLine()
-                If zeile Is Nothing Then client.Close() : Exit While
+                If zeile Is Nothing Then Exit While
                 Invoke(New DAddItem(AddressOf AddItem), zeile)
             Catch ex As Exception
                 If TypeOf ex.InnerException Is SocketException AndAlso DirectCast(ex.InnerException, SocketException).SocketErrorCode = SocketError.Interrupted Then

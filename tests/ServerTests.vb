@@ -27,12 +27,13 @@ Public Class ServerTests
             ServerHost.WaitFor(Function() leiter.Messages().Contains("PN von dispo: Geheim"))
             dispo.CallPrivate("AusloggenToolStripMenuItem_Click", Nothing, EventArgs.Empty)
             ServerHost.WaitFor(Function() leiter.Messages().Contains("Disponent dispo hat sich abgemeldet"))
-            ' the server ends the connection: the client sees it closed
+            ' the server ends the connection: the client stops listening
             leiter.Run(Sub()
                            leiter.Form.streamw.WriteLine("/exit")
                            leiter.Form.streamw.Flush()
                        End Sub)
-            ServerHost.WaitFor(Function() Not leiter.Run(Function() leiter.Form.client.Connected))
+            Dim listen = DirectCast(GetType(Form1).GetField("t", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(leiter.Form), Threading.Thread)
+            Assert.True(listen.Join(5000))
         End Using
     End Sub
 

@@ -142,6 +142,7 @@ Public Class FormTests
         Global.ELROREX.SR_Leitstelle.Client.My.MySettings.Default.omsipath = folder
         f.loadomsimaps()
         Assert.EndsWith("Karte", f.tscmd_ausOMSIMap.DropDownItems(0).Text)
+        Directory.Delete(folder, True)
     End Sub
 
     <Fact>

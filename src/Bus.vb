@@ -10,16 +10,16 @@ Public Class Bus
     ''' A number already in the list is ignored, so each fleet number appears once, in first-added
     ''' order.
     ''' </summary>
-    Public Sub addNumber(int As String)
+    Public Sub addNumber(busnr As String)
         Dim already As Boolean = False
         For Each nr As String In number
-            If nr = int Then
+            If nr = busnr Then
                 already = True
                 Exit For
             End If
         Next
         If Not already Then
-            number.Add(int)
+            number.Add(busnr)
         End If
     End Sub
 End Class

@@ -112,18 +112,18 @@ Partial Public Class Form1
         If My.Computer.FileSystem.DirectoryExists(My.Settings.omsipath & "\maps") Then
             For Each pin As String In My.Computer.FileSystem.GetDirectories(My.Settings.omsipath & "\maps", FileIO.SearchOption.SearchTopLevelOnly, "*")
                 If My.Computer.FileSystem.DirectoryExists(pin & "\TTData") Then
-                    Dim __tscmd As ToolStripMenuItem = tscmd_ausOMSIMap.DropDownItems.Add(pin.Replace(My.Settings.omsipath & "\maps\", ""))
-                    __tscmd.Tag = pin
-                    btnArrayMaps.Add(__tscmd)
-                    AddHandler __tscmd.Click, AddressOf btnArrayMaps_Click
+                    Dim tscmd As ToolStripMenuItem = tscmd_ausOMSIMap.DropDownItems.Add(pin.Replace(My.Settings.omsipath & "\maps\", ""))
+                    tscmd.Tag = pin
+                    btnArrayMaps.Add(tscmd)
+                    AddHandler tscmd.Click, AddressOf btnArrayMaps_Click
                 End If
             Next
             If My.Computer.FileSystem.DirectoryExists(My.Settings.omsipath & "\Vehicles\MAN_SD202") Then
             For Each pin As String In My.Computer.FileSystem.GetFiles(My.Settings.omsipath & "\Vehicles\MAN_SD202\", FileIO.SearchOption.SearchTopLevelOnly, "*.hof")
-                Dim __tscmd As ToolStripMenuItem = DatenLadenToolStripMenuItem.DropDownItems.Add(pin.Replace(My.Settings.omsipath & "\Vehicles\MAN_SD202\", ""))
-                __tscmd.Tag = pin
-                btnArrayHof.Add(__tscmd)
-                AddHandler __tscmd.Click, AddressOf btnArrayHof_Click
+                Dim tscmd As ToolStripMenuItem = DatenLadenToolStripMenuItem.DropDownItems.Add(pin.Replace(My.Settings.omsipath & "\Vehicles\MAN_SD202\", ""))
+                tscmd.Tag = pin
+                btnArrayHof.Add(tscmd)
+                AddHandler tscmd.Click, AddressOf btnArrayHof_Click
             Next
             End If
         Else
@@ -140,9 +140,9 @@ Partial Public Class Form1
     End Sub
     Private Sub btnArrayMaps_Click(ByVal sender As Object, ByVal e As EventArgs)
         showLoading()
-        Dim __tscmd As ToolStripMenuItem = DirectCast(sender, ToolStripMenuItem)
+        Dim tscmd As ToolStripMenuItem = DirectCast(sender, ToolStripMenuItem)
         WouldYouLikeToSave()
-        lst = New Leitstelle(__tscmd.Tag & "\TTData")
+        lst = New Leitstelle(tscmd.Tag & "\TTData")
         If client.Connected Then
             streamw.WriteLine("/map " & lst.mapname)
             streamw.Flush()
@@ -161,8 +161,8 @@ Partial Public Class Form1
     End Sub
     Private Sub btnArrayHof_Click(ByVal sender As Object, ByVal e As EventArgs)
         showLoading()
-        Dim __tscmd As ToolStripMenuItem = DirectCast(sender, ToolStripMenuItem)
-        hof = New ELROREX.Drucker.Backend.Enterprise(My.Computer.FileSystem.ReadAllText(__tscmd.Tag, System.Text.Encoding.GetEncoding(1250)).Split({vbCrLf}, StringSplitOptions.None))
+        Dim tscmd As ToolStripMenuItem = DirectCast(sender, ToolStripMenuItem)
+        hof = New ELROREX.Drucker.Backend.Enterprise(My.Computer.FileSystem.ReadAllText(tscmd.Tag, System.Text.Encoding.GetEncoding(1250)).Split({vbCrLf}, StringSplitOptions.None))
         refresh_hof_data()
         closeLoading()
     End Sub
@@ -236,7 +236,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub tim_zeit_Tick(sender As Object, e As EventArgs) Handles tim_time.Tick
+    Private Sub tim_time_Tick(sender As Object, e As EventArgs) Handles tim_time.Tick
         If Not lst Is Nothing Then
             lbl_uhrzeit.Text = führendenull(lst.actTime.Day) & "." & führendenull(lst.actTime.Month) & "." & lst.actTime.Year.ToString.Substring(2) & " " & führendenull(lst.actTime.Hour) & ":" & führendenull(lst.actTime.Minute) & ":" & führendenull(lst.actTime.Second)
         Else
@@ -298,7 +298,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles EinsatzschichtHinzufügenToolStripMenuItem.Click
+    Private Sub EinsatzschichtHinzufügenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EinsatzschichtHinzufügenToolStripMenuItem.Click
         If lst Is Nothing Then MsgBox("Bitte zuerst eine Leitstelle laden.") : Exit Sub
         Dim sch As New Schicht
         sch.dutyid = InputBox("Bitte benennen Sie die neue Schicht.")
@@ -464,7 +464,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub PictureBox1_MouseDown(sender As Object, e As MouseEventArgs) Handles cmd_datei.MouseDown, cmd_hof_functions.MouseDown, cmd_lst.MouseDown
+    Private Sub AllNCAButtons_MouseDown(sender As Object, e As MouseEventArgs) Handles cmd_datei.MouseDown, cmd_hof_functions.MouseDown, cmd_lst.MouseDown
         Dim __sender As PictureBox = DirectCast(sender, PictureBox)
         sender.Image = My.Resources.clicked
     End Sub

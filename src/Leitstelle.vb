@@ -67,16 +67,16 @@ Public Class Leitstelle
         ' without duties are dropped.
         For Each file As String In My.Computer.FileSystem.GetFiles(ttdatafolder, FileIO.SearchOption.SearchTopLevelOnly, "*.ttl")
 
-            Dim liness As String() = My.Computer.FileSystem.ReadAllText(System.IO.Path.GetFullPath(file), System.Text.Encoding.GetEncoding(1250)).Split(vbNewLine)
+            Dim tourLines As String() = My.Computer.FileSystem.ReadAllText(System.IO.Path.GetFullPath(file), System.Text.Encoding.GetEncoding(1250)).Split(vbNewLine)
             Dim useful As Boolean = False
             Dim temporary As New List(Of Schicht)
             i = 0
-            Do Until i = liness.Length
+            Do Until i = tourLines.Length
 
-                If liness(i).Contains("[userallowed]") Then
+                If tourLines(i).Contains("[userallowed]") Then
                     useful = True
-                ElseIf liness(i).Contains("[newtour]") Then
-                    Dim s As Schicht = New Schicht(liness, i, System.IO.Path.GetFileNameWithoutExtension(file), Me)
+                ElseIf tourLines(i).Contains("[newtour]") Then
+                    Dim s As Schicht = New Schicht(tourLines, i, System.IO.Path.GetFileNameWithoutExtension(file), Me)
                     If s.dutys.Count = 0 Then
                     Else
                         temporary.Add(s)

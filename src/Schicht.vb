@@ -87,10 +87,10 @@ Public Class Schicht
     ''' </summary>
     Public Function getActDriveID() As Integer
         If did = -1 Then
-            For Each line In dutys
-                If line.departure > lst.actTime Then
-                    did = dutys.IndexOf(line)
-                    Return dutys.IndexOf(line)
+            For Each dut In dutys
+                If dut.departure > lst.actTime Then
+                    did = dutys.IndexOf(dut)
+                    Return dutys.IndexOf(dut)
                 End If
             Next
             Return -1

@@ -183,10 +183,7 @@ Public Class User : Implements IComparable
         End If
     End Function
 
-    ''' <summary>
-    ''' Despite its name, this handles cmd_convert_e_drive.
-    ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_convert_e_drive.Click
+    Private Sub cmd_convert_e_drive_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_convert_e_drive.Click
         duty.convertToEDrive()
         par.refreshData()
 
@@ -261,7 +258,7 @@ Public Class User : Implements IComparable
         End Try
     End Sub
 
-    Private Sub cmb_bustype__TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_bustype.TextChanged
+    Private Sub cmb_bustype_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_bustype.TextChanged
         duty.bus = cmb_bustype.Text
 
         txt_wagen.Items.Clear()
@@ -338,7 +335,7 @@ Public Class User : Implements IComparable
     ''' duty is Nothing while InitializeComponent runs, and SelectedIndexChanged can already fire
     ''' then.
     ''' </summary>
-    Private Sub TabControl1_TabIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         If duty Is Nothing Then Return
         duty.ti = TabControl1.SelectedIndex
     End Sub
@@ -395,11 +392,11 @@ Public Class User : Implements IComparable
     End Sub
 
     ''' <summary>
-    ''' Despite its name, this handles cmd_random. Setting cmb_bustype.Text fills txt_wagen first,
-    ''' so the vehicle number is drawn from that type. With no numbers, Items(0) throws, the catch
-    ''' swallows it, and the number stays unchanged.
+    ''' Setting cmb_bustype.Text fills txt_wagen first, so the vehicle number is drawn from that
+    ''' type. With no numbers, Items(0) throws, the catch swallows it, and the number stays
+    ''' unchanged.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_random.Click
+    Private Sub cmd_random_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_random.Click
         Dim r As New System.Random
         If cmb_bustype.Items.Count = 0 Then Return
         cmb_bustype.Text = cmb_bustype.Items(r.Next(0, cmb_bustype.Items.Count))
@@ -414,7 +411,7 @@ Public Class User : Implements IComparable
     ''' <summary>
     ''' Entering the panel with the mouse re-reads duty, so changes made elsewhere show up.
     ''' </summary>
-    Private Sub GroupBox1_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox1.MouseEnter
+    Private Sub GroupBox1_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox1.MouseEnter
         refreshData()
     End Sub
 
@@ -422,7 +419,7 @@ Public Class User : Implements IComparable
         sendData()
     End Sub
 
-    Private Sub TextBox1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_bemerkung.GotFocus
+    Private Sub txt_bemerkung_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_bemerkung.GotFocus
         If txt_bemerkung.Text = "keine aktuellen Vorkommnisse" Then
             txt_bemerkung.Text = ""
         End If
@@ -431,7 +428,7 @@ Public Class User : Implements IComparable
     ''' The placeholder also passes through txt_bemerkung_TextChanged, so duty.comment holds it and
     ''' sendData sends it.
     ''' </summary>
-    Private Sub TextBox1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_bemerkung.LostFocus
+    Private Sub txt_bemerkung_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_bemerkung.LostFocus
         If txt_bemerkung.Text = "" Then
             txt_bemerkung.Text = "keine aktuellen Vorkommnisse"
         End If

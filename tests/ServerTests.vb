@@ -16,7 +16,7 @@ Public Class ServerTests
             ' chat
             dispo.Run(Sub()
                           dispo.Form.TextBox1.Text = "Hallo Leiter"
-                          FormTests.CallPrivate(dispo.Form, "Button1_Click_1", Nothing, EventArgs.Empty)
+                          FormTests.CallPrivate(dispo.Form, "cmd_send_msg_Click", Nothing, EventArgs.Empty)
                       End Sub)
             ServerHost.WaitFor(Function() leiter.Messages().Contains("dispo: Hallo Leiter"))
             ' private message, as the double click on a dispatcher sends it

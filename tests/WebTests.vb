@@ -9,7 +9,7 @@ Public Class WebTests
                          host.Form.txt_interpret.Text = "Kraftwerk"
                          host.Form.txt_titel.Text = "Autobahn"
                      End Sub)
-            host.ClosingDialogs("Button2_Click_1", Nothing, EventArgs.Empty)
+            host.ClosingDialogs("cmd_musikwunsch_send_Click", Nothing, EventArgs.Empty)
             Assert.True(ServerHost.Printed("Musikwunsch: nick=leiter, interpret=Kraftwerk, title=Autobahn"))
             ' sent: the fields are emptied
             Assert.Equal("", host.Run(Function() host.Form.txt_interpret.Text))
@@ -24,7 +24,7 @@ Public Class WebTests
                          host.Form.txt_meldung_lst.SelectedIndex = 0
                          host.Form.txt_meld_nachr.Text = "Bus liegengeblieben"
                      End Sub)
-            host.ClosingDialogs("Button1_Click_2", Nothing, EventArgs.Empty)
+            host.ClosingDialogs("cmd_meldung_send_Click", Nothing, EventArgs.Empty)
             Assert.True(ServerHost.Printed("Meldung abgelehnt, Feld fehlt: type"))
             ' not sent: the message stays
             Assert.Equal("Bus liegengeblieben", host.Run(Function() host.Form.txt_meld_nachr.Text))

@@ -214,8 +214,7 @@ Partial Public Class Form1
             If sch.isActualDuty Then
                 Dim exists As Boolean = False
                 For Each usr As User In FlowLayoutPanel1.Controls
-                    Dim usrr As User = usr
-                    If usrr.duty Is sch Then
+                    If usr.duty Is sch Then
                         exists = True
                         Exit For
                     End If
@@ -339,10 +338,8 @@ Partial Public Class Form1
 
     Private Sub AusAktuellenDatenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AusAktuellenDatenToolStripMenuItem.Click
         If lst Is Nothing Then MsgBox("Bitte zuerst eine Leitstelle laden.") : Exit Sub
-        Dim new_lst As Leitstelle = lst
         WouldYouLikeToSave()
-        new_lst.cleanup()
-        lst = new_lst
+        lst.cleanup()
         If client.Connected Then
             streamw.WriteLine("/map " & lst.mapname)
             streamw.Flush()
@@ -465,7 +462,6 @@ Partial Public Class Form1
     End Sub
 
     Private Sub AllNCAButtons_MouseDown(sender As Object, e As MouseEventArgs) Handles cmd_datei.MouseDown, cmd_hof_functions.MouseDown, cmd_lst.MouseDown
-        Dim __sender As PictureBox = DirectCast(sender, PictureBox)
         sender.Image = My.Resources.clicked
     End Sub
 

@@ -113,8 +113,6 @@ Public Class Leitstelle
 
             temp = schichten(i)
 
-            Dim a As Integer = 0
-
             ' The last duty's dayoffset is taken as the largest offset of the tour.
             Dim maxOffset As Integer = temp.dutys(temp.dutys.Count - 1).dayoffset
             temp.did = -1

@@ -74,7 +74,7 @@ Public Class Schicht
         Return 0
     End Function
     Public Overrides Function ToString() As String
-        Return dutyid & "-" & CBool(realduty)
+        Return dutyid & "-" & realduty
     End Function
 
     Public Sub New()

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports System.Runtime.Serialization.Formatters.Binary
 
-' Jobs 3 to 9 and 14 through Form1 and its duty panels, on the timetable under data/.
+' Form1 and its duty panels, on the timetable under data/.
 Public Class FormTests
     Public Shared Function CallPrivate(target As Object, name As String, ParamArray args As Object()) As Object
         Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
@@ -34,7 +34,7 @@ Public Class FormTests
         Assert.Equal("Umleitung", u1.duty.comment)
         CallPrivate(u1, "Button1_Click_1", u1.Button1, EventArgs.Empty)
         Assert.Equal(257, u1.Height)
-        ' job 5: all panels at once
+        ' all panels at once
         f.ZeigeAlleFahrtenToolStripMenuItem.PerformClick()
         Assert.All(Panels(f), Sub(u) Assert.Equal(1, u.TabControl1.SelectedIndex))
         f.AlleEinklappenToolStripMenuItem.PerformClick()

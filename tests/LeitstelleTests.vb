@@ -1,4 +1,4 @@
-' Duty rosters read from the timetable folder under data/ (jobs 2 and 6) and the rules they rest on:
+' Duty rosters read from the timetable folder under data/ and the rules they rest on:
 ' driving days, holidays, night tours, stop times and departures at a station.
 Public Class LeitstelleTests
     Public Shared ReadOnly Map As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "maps", "Testmap")

@@ -1,4 +1,4 @@
-' Jobs 10 and 11 through the client's own code, the stand-in server (stubs/Server) as its host.
+' Server functions through the client's own code, the stand-in server (stubs/Server) as its host.
 <Collection("Server")>
 Public Class ServerTests
 

@@ -1,4 +1,4 @@
-' Jobs 1, 12 and 13: update check, music request and incident report against the stand-in web server.
+' Update check, music request and incident report against the stand-in web server.
 <Collection("Server")>
 Public Class WebTests
     <Fact>
